@@ -78,9 +78,9 @@ Public Class Form1
         On Error Resume Next
         '----初始化临时文件夹-----
 
-        MkDir(My.Application.Info.DirectoryPath & "\Pic\")
+        MkDir(My.Application.Info.DirectoryPath & "/Pic/")
         ' Pic is emptied first so tiles from an earlier run are not mixed with this one.
-        Kill(My.Application.Info.DirectoryPath & "\Pic\" & "*.*")
+        Kill(My.Application.Info.DirectoryPath & "/Pic/" & "*.*")
 
         ' Settings and the list are locked while the worker reads them.
         GroupBox1.Enabled = False
@@ -152,17 +152,17 @@ Public Class Form1
                         Case "bmp"
                             ' Names are Pic_<list index>_<row>_<column>. "jpg" and "jpeg" both
                             ' write .jpg.
-                            img.Save(My.Application.Info.DirectoryPath & "\Pic\" & "Pic_" & c & "_" & b & "_" & a & ".bmp", Drawing.Imaging.ImageFormat.Bmp)
+                            img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".bmp", Drawing.Imaging.ImageFormat.Bmp)
                         Case "jpeg"
-                            img.Save(My.Application.Info.DirectoryPath & "\Pic\" & "Pic_" & c & "_" & b & "_" & a & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
+                            img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
                         Case "jpg"
-                            img.Save(My.Application.Info.DirectoryPath & "\Pic\" & "Pic_" & c & "_" & b & "_" & a & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
+                            img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".jpg", Drawing.Imaging.ImageFormat.Jpeg)
                         Case "png"
-                            img.Save(My.Application.Info.DirectoryPath & "\Pic\" & "Pic_" & c & "_" & b & "_" & a & ".png", Drawing.Imaging.ImageFormat.Png)
+                            img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".png", Drawing.Imaging.ImageFormat.Png)
                         Case "gif"
-                            img.Save(My.Application.Info.DirectoryPath & "\Pic\" & "Pic_" & c & "_" & b & "_" & a & ".gif", Drawing.Imaging.ImageFormat.Gif)
+                            img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".gif", Drawing.Imaging.ImageFormat.Gif)
                         Case "tiff"
-                            img.Save(My.Application.Info.DirectoryPath & "\Pic\" & "Pic_" & c & "_" & b & "_" & a & ".tiff", Drawing.Imaging.ImageFormat.Tiff)
+                            img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".tiff", Drawing.Imaging.ImageFormat.Tiff)
                     End Select
 
                     ' Ratio to the fractional tile count. E.g. a = 1, width 250, pic_w 100 gives 2
@@ -255,7 +255,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged, TextBox2.TextChanged
         If ComboBox2.Text = "按大小分割" Then
             ' Size mode resets only negative values. Rows/columns mode keeps at least 1 because
             ' the value divides the picture size.

@@ -1,0 +1,168 @@
+Imports System.Reflection
+
+Public Class Form1Tests
+
+    Private Shared ReadOnly Pic As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pic")
+
+    ' Shows the window, as Module1.Main does.
+    Private Shared Function Start() As Form1
+        Dim f As New Form1
+        f.Show()
+        Return f
+    End Function
+
+    ' A new folder holding a black picture of each given size, named p<index>.jpg.
+    Private Shared Function Pictures(ByVal ParamArray sizes As Size()) As String
+        Dim dir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pictures", Guid.NewGuid().ToString())
+        Directory.CreateDirectory(dir)
+        For i As Integer = 0 To sizes.Length - 1
+            Using bm As New Bitmap(sizes(i).Width, sizes(i).Height)
+                bm.Save(Path.Combine(dir, "p" & i & ".jpg"), Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        Return dir
+    End Function
+
+    ' Clicks the button with the given text on the next dialog that opens, after fill has run on it.
+    Private Shared Sub Answer(ByVal text As String, Optional ByVal fill As Action(Of Form) = Nothing)
+        Dim tm As New Timer With {.Interval = 50}
+        AddHandler tm.Tick,
+            Sub()
+                For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    Dim b As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = text)
+                    If b IsNot Nothing Then
+                        tm.Stop()
+                        If fill IsNot Nothing Then fill(o)
+                        b.PerformClick()
+                    End If
+                Next
+            End Sub
+        tm.Start()
+    End Sub
+
+    Private Shared Function Worker(ByVal f As Form1) As Threading.Thread
+        Return GetType(Form1).GetField("t", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+    End Function
+
+    ' Clicks 开始分割, answers No to the done message and waits for the worker to stop.
+    Private Shared Sub Split(ByVal f As Form1)
+        Answer("No")
+        f.Button1.PerformClick()
+        Do While Worker(f).IsAlive
+            Application.DoEvents()
+        Loop
+    End Sub
+
+    Private Shared Function Bright(ByVal bm As Bitmap) As Boolean
+        For y As Integer = 0 To bm.Height - 1
+            For x As Integer = 0 To bm.Width - 1
+                If bm.GetPixel(x, y).R > 128 Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub Starts_as_the_limited_edition_with_its_load_defaults()
+        Dim f As Form1 = Start()
+        Assert.EndsWith(" - 限制版", f.Text)
+        Assert.Equal({"jpg", "按大小分割", "jpg"}, {f.ComboBox1.Text, f.ComboBox2.Text, f.ComboBox3.Text})
+        Assert.False(f.ComboBox1.Enabled Or f.ComboBox2.Enabled Or f.ComboBox3.Enabled)
+        Assert.Equal({"分割的宽度", "分割的高度", "100", "100"}, {f.Label1.Text, f.Label2.Text, f.TextBox1.Text, f.TextBox2.Text})
+    End Sub
+
+    <Fact>
+    Public Sub Choosing_a_folder_lists_its_jpg_files_renamed_to_lower_case()
+        Dim dir As String = Pictures()
+        Directory.CreateDirectory(Path.Combine(dir, "sub"))
+        File.WriteAllText(Path.Combine(dir, "A.JPG"), "")
+        File.WriteAllText(Path.Combine(dir, "sub", "B.Jpg"), "")
+        File.WriteAllText(Path.Combine(dir, "c.png"), "")
+        Dim f As Form1 = Start()
+        f.FBD1.SelectedPath = dir
+        Answer("OK")
+        f.Button2.PerformClick()
+        Dim expected As String() = {Path.Combine(dir, "a.jpg"), Path.Combine(dir, "sub", "b.jpg")}
+        Assert.Equal(expected, f.ListBox1.Items.Cast(Of String))
+        Assert.Equal(expected, Directory.GetFiles(dir, "*.jpg", SearchOption.AllDirectories).OrderBy(Function(x) x))
+    End Sub
+
+    <Fact>
+    Public Sub Insert_adds_the_file_picked_in_the_open_dialog()
+        Dim picked As String = Path.Combine(Pictures(New Size(10, 10)), "p0.jpg")
+        Dim f As Form1 = Start()
+        Answer("Open", Sub(d) d.Controls.OfType(Of ComboBox).Single(Function(c) c.Text = "").Text = picked)
+        f.B_Insert.PerformClick()
+        Assert.Equal({picked}, f.ListBox1.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_removes_only_the_selected_entries()
+        Dim f As Form1 = Start()
+        f.ListBox1.Items.AddRange({"/a.jpg", "/b.jpg", "/c.jpg", "/d.jpg"})
+        f.ListBox1.SetSelected(0, True)
+        f.ListBox1.SetSelected(2, True)
+        f.B_Delete.PerformClick()
+        Assert.Equal({"/b.jpg", "/d.jpg"}, f.ListBox1.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub Clear_empties_the_list()
+        Dim f As Form1 = Start()
+        f.ListBox1.Items.AddRange({"/a.jpg", "/b.jpg"})
+        f.B_Clear.PerformClick()
+        Assert.Empty(f.ListBox1.Items)
+    End Sub
+
+    <Fact>
+    Public Sub Split_saves_the_tiles_of_every_listed_picture_in_Pic()
+        Directory.CreateDirectory(Pic)
+        File.WriteAllText(Path.Combine(Pic, "Pic_9_9_9.jpg"), "")
+        Dim dir As String = Pictures(New Size(250, 120), New Size(200, 200))
+        Dim f As Form1 = Start()
+        f.ListBox1.Items.AddRange({Path.Combine(dir, "p0.jpg"), Path.Combine(dir, "p1.jpg")})
+        f.TextBox1.Text = "60"
+        f.TextBox2.Text = "70"
+        Split(f)
+        Dim expected As New Dictionary(Of String, Size)
+        For Each p In {New With {.c = 0, .widths = {60, 60, 60, 60, 10}, .heights = {70, 50}},
+                       New With {.c = 1, .widths = {60, 60, 60, 20}, .heights = {70, 70, 60}}}
+            For b As Integer = 0 To p.heights.Length - 1
+                For a As Integer = 0 To p.widths.Length - 1
+                    expected.Add("Pic_" & p.c & "_" & b & "_" & a & ".jpg", New Size(p.widths(a), p.heights(b)))
+                Next
+            Next
+        Next
+        Assert.Equal(expected.Keys.OrderBy(Function(x) x), Directory.GetFiles(Pic).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
+        For Each tile In expected
+            Using bm As New Bitmap(Path.Combine(Pic, tile.Key))
+                Assert.Equal(tile.Value, bm.Size)
+                Assert.Equal(tile.Key.EndsWith("_0.jpg"), Bright(bm))
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Split_rules_an_even_size_makes_no_empty_edge_tile_and_an_empty_list_starts_nothing()
+        Dim f As Form1 = Start()
+        f.Button1.PerformClick()
+        Assert.Null(Worker(f))
+        f.ListBox1.Items.Add(Path.Combine(Pictures(New Size(120, 140)), "p0.jpg"))
+        f.TextBox1.Text = "60"
+        f.TextBox2.Text = "70"
+        Split(f)
+        Assert.Equal({"Pic_0_0_0.jpg", "Pic_0_0_1.jpg", "Pic_0_1_0.jpg", "Pic_0_1_1.jpg"}, Directory.GetFiles(Pic).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
+    End Sub
+
+    <Fact>
+    Public Sub A_negative_size_in_either_box_comes_back_as_100_and_0_stays()
+        Dim f As Form1 = Start()
+        f.TextBox1.Text = "-5"
+        f.TextBox2.Text = "-5"
+        Assert.Equal({"100", "100"}, {f.TextBox1.Text, f.TextBox2.Text})
+        f.TextBox1.Text = "0"
+        f.TextBox2.Text = "0"
+        Assert.Equal({"0", "0"}, {f.TextBox1.Text, f.TextBox2.Text})
+    End Sub
+
+End Class
