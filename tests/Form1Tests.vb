@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class Form1Tests
 
     Private Shared ReadOnly Pic As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pic")
@@ -52,6 +50,11 @@ Public Class Form1Tests
             Application.DoEvents()
         Loop
     End Sub
+
+    ' The names of the files in Pic, in order.
+    Private Shared Function Tiles() As IEnumerable(Of String)
+        Return Directory.GetFiles(Pic).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x)
+    End Function
 
     Private Shared Function Bright(ByVal bm As Bitmap) As Boolean
         For y As Integer = 0 To bm.Height - 1
@@ -133,7 +136,7 @@ Public Class Form1Tests
                 Next
             Next
         Next
-        Assert.Equal(expected.Keys.OrderBy(Function(x) x), Directory.GetFiles(Pic).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
+        Assert.Equal(expected.Keys.OrderBy(Function(x) x), Tiles())
         For Each tile In expected
             Using bm As New Bitmap(Path.Combine(Pic, tile.Key))
                 Assert.Equal(tile.Value, bm.Size)
@@ -151,7 +154,7 @@ Public Class Form1Tests
         f.TextBox1.Text = "60"
         f.TextBox2.Text = "70"
         Split(f)
-        Assert.Equal({"Pic_0_0_0.jpg", "Pic_0_0_1.jpg", "Pic_0_1_0.jpg", "Pic_0_1_1.jpg"}, Directory.GetFiles(Pic).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x))
+        Assert.Equal({"Pic_0_0_0.jpg", "Pic_0_0_1.jpg", "Pic_0_1_0.jpg", "Pic_0_1_1.jpg"}, Tiles())
     End Sub
 
     <Fact>
