@@ -67,6 +67,7 @@ Public Class Form1
         If ListBox1.Items.Count < 1 Then
             Return
         End If
+        GroupBox1.Enabled = False
         t = New Thread(AddressOf Me.makestart)
         t.Start()
 
@@ -85,17 +86,31 @@ Public Class Form1
         ' Settings and the list are locked while the worker reads them.
         GroupBox1.Enabled = False
         Dim bm As Drawing.Bitmap
+        Dim failed As String = ""
 
 
         For c = 0 To ListBox1.Items.Count - 1 Step 1
 
             picname = ListBox1.Items.Item(c)
+            Err.Clear()
             bm = New Drawing.Bitmap(picname)
+            ' A file that is not a readable image is skipped and named in the done message.
+            If Err.Number <> 0 Then
+                failed = failed & Chr(13) & Chr(10) & picname
+                Continue For
+            End If
 
             Select Case ComboBox2.Text
                 Case "按大小分割"
                     pic_w = Val(TextBox1.Text)
                     pic_h = Val(TextBox2.Text)
+                    ' 0 splits at the picture's own width or height.
+                    If pic_w = 0 Then
+                        pic_w = bm.Width
+                    End If
+                    If pic_h = 0 Then
+                        pic_h = bm.Height
+                    End If
 
                 Case "按行列分割"
                     ' Rows/columns mode becomes a tile size by integer division. E.g. 251 \ 2 =
@@ -147,6 +162,7 @@ Public Class Form1
 
                     '//保存位图
 
+                    Err.Clear()
                     Select Case ComboBox3.Text
 
                         Case "bmp"
@@ -164,20 +180,27 @@ Public Class Form1
                         Case "tiff"
                             img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".tiff", Drawing.Imaging.ImageFormat.Tiff)
                     End Select
+                    ' A picture with a tile that could not be saved is named in the done message once.
+                    If Err.Number <> 0 And Not failed.EndsWith(Chr(13) & Chr(10) & picname) Then
+                        failed = failed & Chr(13) & Chr(10) & picname
+                    End If
+                    g.Dispose()
+                    img.Dispose()
 
                     ' Ratio to the fractional tile count. E.g. a = 1, width 250, pic_w 100 gives 2
                     ' / 2.5 * 100 = 80.
-                    ProgressBar3.Value = ((a + 1) / (bm.Width / pic_w)) * 100
+                    ProgressBar3.Value = Math.Min(((a + 1) / (bm.Width / pic_w)) * 100, 100)
 
                 Next
-                ProgressBar2.Value = ((b + 1) / (bm.Height / pic_h)) * 100
+                ProgressBar2.Value = Math.Min(((b + 1) / (bm.Height / pic_h)) * 100, 100)
 
             Next
+            bm.Dispose()
 
             ProgressBar1.Value = ((c + 1) / ListBox1.Items.Count) * 100
 
         Next
-        chooes = MsgBox("图片分割完毕" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "分割好的图片保存在[" & My.Application.Info.DirectoryPath & "\Pic\" & "]中" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "是否浏览该文件夹？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "软件提示")
+        chooes = MsgBox(IIf(failed = "", "图片分割完毕", "以下图片分割失败：" & failed) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "分割好的图片保存在[" & My.Application.Info.DirectoryPath & "\Pic\" & "]中" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "是否浏览该文件夹？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "软件提示")
 
         GroupBox1.Enabled = True
 
@@ -217,9 +240,7 @@ Public Class Form1
 
         fop = fso.GetFolder(Path)
         For Each fip In fop.Files
-            ' Assigning Name renames the file on disk to lower case. The last dot-separated part
-            ' is then matched against ComboBox1.
-            fip.Name = LCase(fip.Name)  '转换为小写
+            ' The last dot-separated part of the name, in lower case, is matched against ComboBox1.
             Dim arr As Object
             arr = Split(fip.Name, ".")
             If (LCase(arr(UBound(arr))) = ComboBox1.Text) Then

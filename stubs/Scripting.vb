@@ -34,15 +34,9 @@ Public Class File
         Me.Path = path
     End Sub
 
-    ' Setting the name renames the file on disk, in its folder.
-    Public Property Name As String
+    Public ReadOnly Property Name As String
         Get
-            Return IO.Path.GetFileName(_Path)
+            Return IO.Path.GetFileName(Path)
         End Get
-        Set(ByVal value As String)
-            Dim target As String = IO.Path.Combine(IO.Path.GetDirectoryName(_Path), value)
-            If target <> _Path Then IO.File.Move(_Path, target)
-            _Path = target
-        End Set
     End Property
 End Class

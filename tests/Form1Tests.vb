@@ -21,19 +21,22 @@ Public Class Form1Tests
         Return dir
     End Function
 
+    ' The selectable button with the given text on an open form, if there is one.
+    Private Shared Function Find(ByVal text As String) As Button
+        Return Application.OpenForms.Cast(Of Form).ToList().SelectMany(Function(o) o.Controls.OfType(Of Button)).FirstOrDefault(Function(x) x.Text = text AndAlso x.CanSelect)
+    End Function
+
     ' Clicks the button with the given text on the next dialog that opens, after fill has run on it.
     Private Shared Sub Answer(ByVal text As String, Optional ByVal fill As Action(Of Form) = Nothing)
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick,
             Sub()
-                For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    Dim b As Button = o.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = text)
-                    If b IsNot Nothing Then
-                        tm.Stop()
-                        If fill IsNot Nothing Then fill(o)
-                        b.PerformClick()
-                    End If
-                Next
+                Dim b As Button = Find(text)
+                If b IsNot Nothing Then
+                    tm.Stop()
+                    If fill IsNot Nothing Then fill(b.FindForm())
+                    b.PerformClick()
+                End If
             End Sub
         tm.Start()
     End Sub
@@ -42,14 +45,24 @@ Public Class Form1Tests
         Return GetType(Form1).GetField("t", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function
 
-    ' Clicks 开始分割, answers No to the done message and waits for the worker to stop.
-    Private Shared Sub Split(ByVal f As Form1)
-        Answer("No")
+    ' Clicks 开始分割 twice, as a quick double click does, and checks that one worker starts.
+    ' Answers No to the done message, waits for the worker to stop and returns the message. The
+    ' test thread pumps no messages meanwhile, as Mono's X11 driver is not safe for two loops.
+    Private Shared Function Split(ByVal f As Form1) As String
         f.Button1.PerformClick()
-        Do While Worker(f).IsAlive
-            Application.DoEvents()
+        Dim first As Threading.Thread = Worker(f)
+        f.Button1.PerformClick()
+        Assert.Same(first, Worker(f))
+        Dim no As Button = Nothing
+        Do While no Is Nothing
+            Threading.Thread.Sleep(20)
+            no = Find("No")
         Loop
-    End Sub
+        Dim text As String = no.FindForm().GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(no.FindForm())
+        no.PerformClick()
+        first.Join()
+        Return text
+    End Function
 
     ' The names of the files in Pic, in order.
     Private Shared Function Tiles() As IEnumerable(Of String)
@@ -75,7 +88,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Choosing_a_folder_lists_its_jpg_files_renamed_to_lower_case()
+    Public Sub Choosing_a_folder_lists_its_jpg_files_in_any_case_and_renames_none()
         Dim dir As String = Pictures()
         Directory.CreateDirectory(Path.Combine(dir, "sub"))
         File.WriteAllText(Path.Combine(dir, "A.JPG"), "")
@@ -85,9 +98,9 @@ Public Class Form1Tests
         f.FBD1.SelectedPath = dir
         Answer("OK")
         f.Button2.PerformClick()
-        Dim expected As String() = {Path.Combine(dir, "a.jpg"), Path.Combine(dir, "sub", "b.jpg")}
+        Dim expected As String() = {Path.Combine(dir, "A.JPG"), Path.Combine(dir, "sub", "B.Jpg")}
         Assert.Equal(expected, f.ListBox1.Items.Cast(Of String))
-        Assert.Equal(expected, Directory.GetFiles(dir, "*.jpg", SearchOption.AllDirectories).OrderBy(Function(x) x))
+        Assert.True(expected.All(AddressOf File.Exists))
     End Sub
 
     <Fact>
@@ -146,15 +159,20 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Split_rules_an_even_size_makes_no_empty_edge_tile_and_an_empty_list_starts_nothing()
+    Public Sub Split_rules_even_and_0_sizes_an_unreadable_file_and_an_empty_list()
         Dim f As Form1 = Start()
         f.Button1.PerformClick()
         Assert.Null(Worker(f))
-        f.ListBox1.Items.Add(Path.Combine(Pictures(New Size(120, 140)), "p0.jpg"))
+        Dim dir As String = Pictures(New Size(120, 140))
+        File.WriteAllText(Path.Combine(dir, "q.jpg"), "")
+        f.ListBox1.Items.AddRange({Path.Combine(dir, "p0.jpg"), Path.Combine(dir, "q.jpg")})
         f.TextBox1.Text = "60"
         f.TextBox2.Text = "70"
-        Split(f)
+        Assert.StartsWith("以下图片分割失败：" & vbCrLf & Path.Combine(dir, "q.jpg") & vbCrLf, Split(f))
         Assert.Equal({"Pic_0_0_0.jpg", "Pic_0_0_1.jpg", "Pic_0_1_0.jpg", "Pic_0_1_1.jpg"}, Tiles())
+        f.TextBox1.Text = "0"
+        Split(f)
+        Assert.Equal({"Pic_0_0_0.jpg", "Pic_0_1_0.jpg"}, Tiles())
     End Sub
 
     <Fact>
