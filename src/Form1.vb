@@ -96,7 +96,7 @@ Public Class Form1
             bm = New Drawing.Bitmap(picname)
             ' A file that is not a readable image is skipped and named in the done message.
             If Err.Number <> 0 Then
-                failed = failed & Chr(13) & Chr(10) & picname
+                failed = failed & vbCrLf & picname
                 Continue For
             End If
 
@@ -181,8 +181,8 @@ Public Class Form1
                             img.Save(My.Application.Info.DirectoryPath & "/Pic/" & "Pic_" & c & "_" & b & "_" & a & ".tiff", Drawing.Imaging.ImageFormat.Tiff)
                     End Select
                     ' A picture with a tile that could not be saved is named in the done message once.
-                    If Err.Number <> 0 And Not failed.EndsWith(Chr(13) & Chr(10) & picname) Then
-                        failed = failed & Chr(13) & Chr(10) & picname
+                    If Err.Number <> 0 And Not failed.EndsWith(vbCrLf & picname) Then
+                        failed = failed & vbCrLf & picname
                     End If
                     g.Dispose()
                     img.Dispose()
@@ -200,15 +200,14 @@ Public Class Form1
             ProgressBar1.Value = ((c + 1) / ListBox1.Items.Count) * 100
 
         Next
-        chooes = MsgBox(IIf(failed = "", "图片分割完毕", "以下图片分割失败：" & failed) & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "分割好的图片保存在[" & My.Application.Info.DirectoryPath & "\Pic\" & "]中" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "是否浏览该文件夹？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "软件提示")
+        chooes = MsgBox(IIf(failed = "", "图片分割完毕", "以下图片分割失败：" & failed) & vbCrLf & vbCrLf & "分割好的图片保存在[" & My.Application.Info.DirectoryPath & "\Pic\" & "]中" & vbCrLf & vbCrLf & "是否浏览该文件夹？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "软件提示")
 
         GroupBox1.Enabled = True
 
         ProgressBar1.Value = 0
         ProgressBar2.Value = 0
         ProgressBar3.Value = 0
-        ' 6 is the Yes result of MsgBox.
-        If chooes = 6 Then
+        If chooes = MsgBoxResult.Yes Then
             Shell("explorer """ & My.Application.Info.DirectoryPath & "\Pic""", AppWinStyle.NormalFocus)
         End If
         t.Abort()
