@@ -19,7 +19,7 @@ Public Class Form1
     Private h, w As Integer '// Trim小图的宽度 高度
     Private g As Graphics
     Private img As Image
-    Private chooes As Integer
+    Private choice As Integer
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
        
@@ -200,14 +200,14 @@ Public Class Form1
             ProgressBar1.Value = ((c + 1) / ListBox1.Items.Count) * 100
 
         Next
-        chooes = MsgBox(IIf(failed = "", "图片分割完毕", "以下图片分割失败：" & failed) & vbCrLf & vbCrLf & "分割好的图片保存在[" & My.Application.Info.DirectoryPath & "\Pic\" & "]中" & vbCrLf & vbCrLf & "是否浏览该文件夹？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "软件提示")
+        choice = MsgBox(IIf(failed = "", "图片分割完毕", "以下图片分割失败：" & failed) & vbCrLf & vbCrLf & "分割好的图片保存在[" & My.Application.Info.DirectoryPath & "\Pic\" & "]中" & vbCrLf & vbCrLf & "是否浏览该文件夹？", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "软件提示")
 
         GroupBox1.Enabled = True
 
         ProgressBar1.Value = 0
         ProgressBar2.Value = 0
         ProgressBar3.Value = 0
-        If chooes = MsgBoxResult.Yes Then
+        If choice = MsgBoxResult.Yes Then
             Shell("explorer """ & My.Application.Info.DirectoryPath & "\Pic""", AppWinStyle.NormalFocus)
         End If
         t.Abort()
@@ -225,12 +225,12 @@ Public Class Form1
         If TextBox3.Text = Nothing Then
             Return
         Else
-            GetTxt(TextBox3.Text)
+            GetPictures(TextBox3.Text)
         End If
 
     End Sub
 
-    Private Sub GetTxt(ByRef Path As String)
+    Private Sub GetPictures(ByRef Path As String)
 
         On Error Resume Next
         Dim fso As New Scripting.FileSystemObject
@@ -247,7 +247,7 @@ Public Class Form1
             End If
         Next
         For Each fp In fop.SubFolders
-            GetTxt(fp.Path)
+            GetPictures(fp.Path)
         Next
 
     End Sub

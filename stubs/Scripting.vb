@@ -1,5 +1,5 @@
 ' Stand-in for the Windows COM scripting runtime (Scripting.FileSystemObject), which Mono lacks:
-' only the members that Form1.GetTxt calls, doing the work through System.IO.
+' only the members that Form1.GetPictures calls, doing the work through System.IO.
 
 Public Class FileSystemObject
     Public Function GetFolder(ByVal path As String) As Folder
