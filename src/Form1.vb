@@ -148,10 +148,9 @@ Public Class Form1
                     ' The origin uses pic_w and pic_h, not w and h, so edge tiles stay on the
                     ' grid.
                     Dim rect As New RectangleF((a * pic_w), (b * pic_h), w, h) '分割部分图
-                    Dim newBmp As Bitmap = bm.Clone(rect, Imaging.PixelFormat.DontCare)
 
 
-                    img = newBmp '分块的小图
+                    img = bm.Clone(rect, Imaging.PixelFormat.DontCare) '分块的小图
                     g = Drawing.Graphics.FromImage(img)
                     ' The caption is drawn at (5,5) on the first-column tile of every row, only
                     ' when Module1.type equals False.
